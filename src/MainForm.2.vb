@@ -168,14 +168,14 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub ExtendedFileds_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ExtendedFileds_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ExtendedFileds.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' Only the right button opens the menu.
             ExtendedContextMenuStrip.Show()
         End If
     End Sub
 
-    Private Sub btn_Prev_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btn_Prev_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Prev.Click
         Try
             ' EnablePictureButtons disables this button at index 0, which keeps the index from
             ' going below zero in normal use. If it did go below, the lookup there would throw and
@@ -186,7 +186,7 @@ Partial Public Class MainForm
             ErrorHandle.onerror(ex, "Error going to previous picture. ")
         End Try
     End Sub
-    Private Sub btn_Next_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btn_Next_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Next.Click
         Try
             ' The typed caption is stored on the current frame before moving, because
             ' EnablePictureButtons overwrites the text box with the next frame's description.
@@ -426,7 +426,7 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub player_mute_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub player_mute_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles player_mute.Click
         Try
             ' The image shows the state after the click: the sound icon when unmuted, the mute
             ' icon when muted.
@@ -443,7 +443,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub VolumeBar_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub VolumeBar_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VolumeBar.Scroll
         Try
             Me.wmp.settings.volume = Me.VolumeBar.Value
             ' Moving the volume always unmutes, so the new level is heard at once.
@@ -473,7 +473,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub ProgressBar_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ProgressBar_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProgressBar.Scroll
         Try
             ' Playback is paused around the position change and then resumed.
             wmp.Ctlcontrols.pause()

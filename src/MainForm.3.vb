@@ -19,9 +19,31 @@ Partial Public Class MainForm
 
     Private ignore As Boolean
 
+    ''' <summary>
+    ''' Runs tracker, which follows the player.
+    ''' </summary>
+    Private thrd As System.Threading.Thread
+
 #End Region
 
 #Region "player"
+
+    ''' <summary>
+    ''' Runs on thrd while the form lives: while the player plays, the seek bar follows the position as
+    ''' a percentage of the track.
+    ''' </summary>
+    Private Sub tracker()
+        Do Until IsDisposed
+            Try
+                If wmp.playState = WMPLib.WMPPlayState.wmppsPlaying Then
+                    Setprogress(CInt(wmp.Ctlcontrols.currentPosition / wmp.currentMedia.duration * 100))
+                End If
+            Catch ex As Exception
+                ' The player can close its media between the two reads; the next round reads again.
+            End Try
+            System.Threading.Thread.Sleep(250)
+        Loop
+    End Sub
 
     Private Sub player_prev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles player_prev.Click
         Try
@@ -72,7 +94,7 @@ Partial Public Class MainForm
         player_next.Image = My.Resources.img_over_next
     End Sub
 
-    Private Sub player_mute_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub player_mute_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles player_mute.MouseEnter
         If wmp.settings.mute Then
             player_mute.Image = My.Resources.img_over_mute
         Else
@@ -80,7 +102,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub player_mute_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub player_mute_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles player_mute.MouseLeave
         If wmp.settings.mute Then
             player_mute.Image = My.Resources.img_mute
         Else
@@ -110,7 +132,7 @@ Partial Public Class MainForm
         player_stop.Image = My.Resources.img_stop
     End Sub
 
-    Private Sub player_mute_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub player_mute_MouseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles player_mute.MouseUp
         If wmp.settings.mute Then
             player_mute.Image = My.Resources.img_mute
         Else
@@ -150,7 +172,7 @@ Partial Public Class MainForm
         player_next.Image = My.Resources.img_down_next
     End Sub
 
-    Private Sub player_mute_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub player_mute_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles player_mute.MouseDown
         If wmp.settings.mute Then
             player_mute.Image = My.Resources.img_down_mute
         Else
@@ -170,7 +192,7 @@ Partial Public Class MainForm
 
 #Region "Clear/remove buttons"
 
-    Private Sub remall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub remall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles remall.Click
         Try
 
             ' Empties the list first, then resets every tab and the player, so nothing of the last
@@ -282,7 +304,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Handles adding a file to the list
     ''' </summary>
-    Private Sub addfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub addfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles addfile.Click
         Try
 
             OpenFileDialog.FileName = ""
@@ -358,7 +380,7 @@ Partial Public Class MainForm
         cleartags()
     End Sub
 
-    Private Sub remo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub remo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles remo.Click
         Try
 
             ' Acts only when exactly one item is selected. With none selected, or several, the
@@ -386,7 +408,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Handles adding a file folder to the list
     ''' </summary>
-    Private Sub btn_Load_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn_Load_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Load.Click
         Try
 
             Dim ofolderresult As DialogResult = FolderBrowser.ShowDialog

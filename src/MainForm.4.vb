@@ -81,7 +81,7 @@ Partial Public Class MainForm
                         End If
 
                     Case "Copyright Web Address"
-                        frames.Remove(FrameTypes.CopyrighURL)
+                        frames.Remove(FrameTypes.CopyrightInformationWebAddress)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3CopyrightInformationWebAddressFrame(item.SubItems(1).Text)
                             frames.Add(frame)
@@ -95,7 +95,7 @@ Partial Public Class MainForm
                         End If
 
                     Case "International Standard Recording Code"
-                        frames.Remove(FrameTypes.ISRC)
+                        frames.Remove(FrameTypes.InternationalStandardRecordingCode)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3InternationalStandardRecordingCodeFrame(item.SubItems(1).Text)
                             frames.Add(frame)
@@ -130,35 +130,35 @@ Partial Public Class MainForm
                         End If
 
                     Case "Lyricist"
-                        frames.Remove(FrameTypes.Lyricists)
+                        frames.Remove(FrameTypes.Lyricist)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3LyricistFrame(item.SubItems(1).Text)
                             frames.Add(frame)
                         End If
 
                     Case "Artist Web Address"
-                        frames.Remove(FrameTypes.OfficialArtistWebPage)
+                        frames.Remove(FrameTypes.OfficialArtistWebAddress)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3OfficialArtistWebAddressFrame(item.SubItems(1).Text)
                             frames.Add(frame)
                         End If
 
                     Case "Audio File Web Address"
-                        frames.Remove(FrameTypes.OfficialAudioFileWebPage)
+                        frames.Remove(FrameTypes.OfficialAudioFileWebAddress)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3OfficialAudioFileWebAddressFrame(item.SubItems(1).Text)
                             frames.Add(frame)
                         End If
 
                     Case "Audio Source Web Address"
-                        frames.Remove(FrameTypes.OfficialAudioSourceWebPage)
+                        frames.Remove(FrameTypes.OfficialAudioSourceWebAddress)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3OfficialAudioSourceWebAddressFrame(item.SubItems(1).Text)
                             frames.Add(frame)
                         End If
 
                     Case "Internet Radio Station Web Address"
-                        frames.Remove(FrameTypes.OfficialInternetRadioStationWebPage)
+                        frames.Remove(FrameTypes.OfficialInternetRadioStationWebAddress)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3OfficialInternetRadioStationWebAddressFrame(item.SubItems(1).Text)
                             frames.Add(frame)
@@ -216,7 +216,7 @@ Partial Public Class MainForm
                         End If
 
                     Case "Publisher Web Address"
-                        frames.Remove(FrameTypes.PublishersOfficialWebpage)
+                        frames.Remove(FrameTypes.PublisherWebAddress)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3PublisherWebAddressFrame(item.SubItems(1).Text)
                             frames.Add(frame)
@@ -258,7 +258,7 @@ Partial Public Class MainForm
                         End If
 
                     Case "User Defined Web Address"
-                        frames.Remove(FrameTypes.UserDefinedWebLink)
+                        frames.Remove(FrameTypes.UserDefinedWebAddress)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3UserDefinedWebAddressFrame(item.SubItems(1).Text, "")
                             frames.Add(frame)
@@ -296,7 +296,7 @@ Partial Public Class MainForm
 
 #Region " File List events "
 
-    Private Sub FileList_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FileList_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FileList.SelectedIndexChanged
         Try
             ' Every row is painted back to window colours first, so at most one row keeps the
             ' highlight colours.

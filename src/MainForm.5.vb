@@ -272,14 +272,14 @@ Partial Public Class MainForm
 
     End Function
 
-    Private Sub chk_WriteID3v1Tag_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub chk_WriteID3v1Tag_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chk_WriteID3v1Tag.CheckedChanged
         ' Disabling a tag version also disables copying from it and reruns the comparison.
         Panelv1.Enabled = chk_WriteID3v1Tag.Checked
         totwo.Enabled = chk_WriteID3v1Tag.Checked
         checkequal()
     End Sub
 
-    Private Sub chk_WriteID3v2Tag_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub chk_WriteID3v2Tag_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chk_WriteID3v2Tag.CheckedChanged
         ID3v2TabControl.Enabled = chk_WriteID3v2Tag.Checked
         toone.Enabled = chk_WriteID3v2Tag.Checked
         checkequal()
@@ -288,7 +288,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Copies without truncation, since ID3v2 fields are not limited to the ID3v1 sizes.
     ''' </summary>
-    Private Sub totwo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub totwo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles totwo.Click
         Try
             txt_ArtistV2.Text = txt_ArtistV1.Text
             txt_TitleV2.Text = txt_TitleV1.Text
@@ -302,7 +302,7 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub toone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub toone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toone.Click
         Try
             If txt_TrackNumV2.Text <> "" Then
                 ' ID3v1 stores the track in a single byte, so anything above 255 aborts the whole
@@ -363,7 +363,7 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub RemoveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RemoveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveToolStripMenuItem.Click
         Try
             If ExtendedFileds.SelectedItems.Count = 1 Then
                 ' Unchecking and blanking the value is how a field is removed.
@@ -377,7 +377,7 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub EditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditToolStripMenuItem.Click
         Try
             Dim inputstring As String
             If ExtendedFileds.SelectedItems.Count = 1 Then
@@ -436,7 +436,7 @@ Partial Public Class MainForm
     ''' Empty is allowed. Otherwise the value must be 1 to 255. Focus is returned to the box so the
     ''' user corrects it before moving on.
     ''' </summary>
-    Private Sub txt_TrackNumV1_Leave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txt_TrackNumV1_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txt_TrackNumV1.Leave
         If Not isnum(txt_TrackNumV1.Text) Then
             MsgBox("The track number must be a number", MsgBoxStyle.Exclamation, "Error")
             txt_TrackNumV1.Focus()
@@ -487,7 +487,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub txt_YearV2_Leave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txt_YearV2_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txt_YearV2.Leave
         ' Accepts an empty year or exactly four digits.
         If Not isnum(txt_YearV2.Text) Or (txt_YearV2.Text.Length <> 4 And txt_YearV2.Text.Length <> 0) Then
             MsgBox("The year must be a four digit number", MsgBoxStyle.Exclamation, "Error")
@@ -495,7 +495,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub txt_YearV1_Leave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txt_YearV1_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txt_YearV1.Leave
         If Not isnum(txt_YearV1.Text) Or (txt_YearV1.Text.Length <> 4 And txt_YearV1.Text.Length <> 0) Then
             MsgBox("The year must be a four digit number", MsgBoxStyle.Exclamation, "Error")
             txt_YearV1.Focus()

@@ -463,6 +463,30 @@ Partial Public Class MainForm
         End If
     End Sub
 
+    Private Sub BatchRename_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles BatchRename.CheckedChanged
+        ' The format is chosen only when the batch renames.
+        cmb_BatchRename.Enabled = BatchRename.Checked
+    End Sub
+
+    ''' <summary>
+    ''' A copy between the versions needs both written, as runbatch clears a version it doesn't write
+    ''' before copying. So ticking a copy box ticks both write boxes, and unticking a write box unticks
+    ''' both copy boxes.
+    ''' </summary>
+    Private Sub copyto_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles copytov1.CheckedChanged, copytov2.CheckedChanged
+        If CType(sender, CheckBox).Checked Then
+            Writev1.Checked = True
+            Writev2.Checked = True
+        End If
+    End Sub
+
+    Private Sub Writev_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Writev1.CheckedChanged, Writev2.CheckedChanged
+        If Not CType(sender, CheckBox).Checked Then
+            copytov1.Checked = False
+            copytov2.Checked = False
+        End If
+    End Sub
+
     ''' <summary>
     ''' Level 0 is the file name with its last four characters removed, the ".mp3" extension. Level
     ''' 1 is the containing folder, and each further level goes up one parent. For

@@ -1,6 +1,27 @@
 Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+        ' The tag object is made with the form, as Form1_Load reads its genre list.
+        mp3file = New HundredMilesSoftware.UltraID3Lib.UltraID3
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -2289,4 +2310,82 @@ Partial Class MainForm
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents Data As System.Windows.Forms.ColumnHeader
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExtendedContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Field As System.Windows.Forms.ColumnHeader
+    Friend WithEvents FilePath As System.Windows.Forms.ColumnHeader
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents ID3v2TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents MainTabControl As System.Windows.Forms.TabControl
+    Friend WithEvents Panelv1 As System.Windows.Forms.Panel
+    Friend WithEvents PicturePanel As System.Windows.Forms.Panel
+    Friend WithEvents RemoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectPictureDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents TabExceptions As System.Windows.Forms.TabPage
+    Friend WithEvents TabFileRenamer As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageExtended As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageMain As System.Windows.Forms.TabPage
+    Friend WithEvents TabPictureEditor As System.Windows.Forms.TabPage
+    Friend WithEvents TabTagEditor As System.Windows.Forms.TabPage
+    Friend WithEvents TabTrackDetails As System.Windows.Forms.TabPage
+    Friend WithEvents TabWarnings As System.Windows.Forms.TabPage
+    Friend WithEvents VolumeBar As System.Windows.Forms.TrackBar
+    Friend WithEvents addfile As System.Windows.Forms.Button
+    Friend WithEvents al1 As System.Windows.Forms.PictureBox
+    Friend WithEvents al2 As System.Windows.Forms.PictureBox
+    Friend WithEvents ar1 As System.Windows.Forms.PictureBox
+    Friend WithEvents ar2 As System.Windows.Forms.PictureBox
+    Friend WithEvents btn_Load As System.Windows.Forms.Button
+    Friend WithEvents co1 As System.Windows.Forms.PictureBox
+    Friend WithEvents co2 As System.Windows.Forms.PictureBox
+    Friend WithEvents ge1 As System.Windows.Forms.PictureBox
+    Friend WithEvents ge2 As System.Windows.Forms.PictureBox
+    Friend WithEvents grp_VBRInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents id3v1 As System.Windows.Forms.GroupBox
+    Friend WithEvents id3v2 As System.Windows.Forms.GroupBox
+    Friend WithEvents remall As System.Windows.Forms.Button
+    Friend WithEvents remo As System.Windows.Forms.Button
+    Friend WithEvents ti1 As System.Windows.Forms.PictureBox
+    Friend WithEvents ti2 As System.Windows.Forms.PictureBox
+    Friend WithEvents toone As System.Windows.Forms.Button
+    Friend WithEvents totwo As System.Windows.Forms.Button
+    Friend WithEvents tr1 As System.Windows.Forms.PictureBox
+    Friend WithEvents tr2 As System.Windows.Forms.PictureBox
+    Friend WithEvents ye1 As System.Windows.Forms.PictureBox
+    Friend WithEvents ye2 As System.Windows.Forms.PictureBox
 End Class

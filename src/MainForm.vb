@@ -354,6 +354,7 @@ Partial Public Class MainForm
                 Me.lst_Warnings.Items.AddRange(warnings)
                 Me.TabWarnings.Text &= " - " & warnings.Length.ToString()
             End If
+            Me.checkwarning()
 
             Me.EnablePictureButtons()
             Me.disablecontrolers()

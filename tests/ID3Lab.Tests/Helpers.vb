@@ -1,0 +1,91 @@
+' What the tests share: small MP3 files, MainForm opened as the program opens it, and an answerer
+' for the modal dialogs that the form shows.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Friend Module Helpers
+
+    ''' <summary>A silent MP3: MPEG-1 layer III frames of 417 bytes, 128 kbit/s at 44.1 kHz.</summary>
+    Function MakeMp3(ByVal path As String, Optional ByVal frames As Integer = 40) As String
+        Directory.CreateDirectory(IO.Path.GetDirectoryName(path))
+        Dim frame(416) As Byte
+        frame(0) = &HFF : frame(1) = &HFB : frame(2) = &H90 : frame(3) = &H64
+        Using stream As FileStream = File.Create(path)
+            For i As Integer = 1 To frames
+                stream.Write(frame, 0, frame.Length)
+            Next
+        End Using
+        Return path
+    End Function
+
+    Function NewFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "id3lab-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ''' <summary>MainForm as the program builds it, shown so that Form1_Load runs.</summary>
+    Function OpenMainForm() As ID3_Lab.MainForm
+        Dim form As New ID3_Lab.MainForm
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+End Module
+
+''' <summary>
+''' Answers the dialogs that open while it lives, one answer each in turn, from a timer on the
+''' form's thread, and keeps the text of each dialog.
+''' </summary>
+Friend Class DialogAnswerer
+    Implements IDisposable
+
+    Private WithEvents timer As New Timer With {.Interval = 50}
+    Private ReadOnly answers As Queue(Of Action(Of Form))
+    Private ReadOnly answered As New List(Of Form)
+    Public ReadOnly Seen As New List(Of String)
+
+    Public Sub New(ByVal ParamArray answers() As Action(Of Form))
+        Me.answers = New Queue(Of Action(Of Form))(answers)
+        timer.Start()
+    End Sub
+
+    Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+        For Each dialog As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+            If dialog.Modal AndAlso dialog.Visible AndAlso Not answered.Contains(dialog) Then
+                answered.Add(dialog)
+                Seen.Add(TextOf(dialog))
+                If answers.Count > 0 Then answers.Dequeue()(dialog) Else Click("OK")(dialog)
+            End If
+        Next
+    End Sub
+
+    Private Shared Function TextOf(ByVal control As Control) As String
+        Dim text As String = control.Text
+        For Each field As Reflection.FieldInfo In control.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If field.FieldType Is GetType(String) AndAlso field.Name.Contains("text") Then text &= " | " & CStr(field.GetValue(control))
+        Next
+        For Each child As Control In control.Controls
+            text &= " | " & TextOf(child)
+        Next
+        Return text
+    End Function
+
+    ''' <summary>Clicks the button with this text.</summary>
+    Public Shared Function Click(ByVal caption As String) As Action(Of Form)
+        Return Sub(dialog As Form) FindButton(dialog, caption).PerformClick()
+    End Function
+
+    Private Shared Function FindButton(ByVal parent As Control, ByVal caption As String) As Button
+        For Each child As Control In parent.Controls
+            If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = caption Then Return CType(child, Button)
+            Dim found As Button = FindButton(child, caption)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
