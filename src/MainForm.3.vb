@@ -333,6 +333,8 @@ Partial Public Class MainForm
             If sFile = "" Then Exit Sub
 
             Dim FileInfo As New System.IO.FileInfo(sFile)
+            ' The full path is the form that folder plus name rebuilds, whatever form the caller gave.
+            sFile = FileInfo.FullName
             ' The next open-file dialog starts in the folder of the last file added.
             OpenFileDialog.InitialDirectory = FileInfo.DirectoryName
 
@@ -340,7 +342,7 @@ Partial Public Class MainForm
             Dim itmFileMp3MP3 As ListViewItem
             Dim i As Integer = 0
             For i = 0 To FileList.Items.Count - 1
-                ' Column 1 holds the folder with a trailing backslash, so folder plus name
+                ' Column 1 holds the folder with a trailing separator, so folder plus name
                 ' rebuilds the full path. A path already in the list is selected instead of being
                 ' added twice.
                 If sFile = FileList.Items(i).SubItems(1).Text & FileList.Items(i).Text Then
@@ -354,14 +356,14 @@ Partial Public Class MainForm
             ' entry.
             If FileInfo.Extension = ".mp3" Then
                 itmFileMp3 = New ListViewItem(FileInfo.Name)
-                itmFileMp3.SubItems.Add(FileInfo.DirectoryName + "\")
+                itmFileMp3.SubItems.Add(FileInfo.DirectoryName + IO.Path.DirectorySeparatorChar)
                 ' The item key is the full path. This is what lets addfile_Click find the new
                 ' entry with FileList.Items(sfilepath).
                 itmFileMp3.Name = sFile
                 FileList.Items.Add(itmFileMp3)
             ElseIf FileInfo.Extension = ".MP3" Then
                 itmFileMp3MP3 = New ListViewItem(FileInfo.Name)
-                itmFileMp3MP3.SubItems.Add(FileInfo.DirectoryName + "\")
+                itmFileMp3MP3.SubItems.Add(FileInfo.DirectoryName + IO.Path.DirectorySeparatorChar)
                 itmFileMp3MP3.Name = sFile
                 FileList.Items.Add(itmFileMp3MP3)
             End If

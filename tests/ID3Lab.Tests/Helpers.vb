@@ -23,6 +23,23 @@ Friend Module Helpers
         Return folder
     End Function
 
+    ''' <summary>Sets tags in the file with TagLibSharp, as another tagger would.</summary>
+    Sub SetTags(ByVal path As String, ByVal edit As Action(Of TagLib.Id3v1.Tag, TagLib.Id3v2.Tag))
+        Using file As TagLib.File = TagLib.File.Create(path)
+            Dim v2 As TagLib.Id3v2.Tag = CType(file.GetTag(TagLib.TagTypes.Id3v2, True), TagLib.Id3v2.Tag)
+            v2.Version = 3
+            edit(CType(file.GetTag(TagLib.TagTypes.Id3v1, True), TagLib.Id3v1.Tag), v2)
+            file.Save()
+        End Using
+    End Sub
+
+    ''' <summary>The file as TagLibSharp reads it, to check what was saved.</summary>
+    Function ReadTags(ByVal path As String) As TagLib.File
+        Dim file As TagLib.File = TagLib.File.Create(path)
+        file.Dispose()
+        Return file
+    End Function
+
     ''' <summary>MainForm as the program builds it, shown so that Form1_Load runs.</summary>
     Function OpenMainForm() As ID3_Lab.MainForm
         Dim form As New ID3_Lab.MainForm
@@ -31,11 +48,23 @@ Friend Module Helpers
         Return form
     End Function
 
+    ''' <summary>Add File with the open dialog answered: the file is listed and selected.</summary>
+    Sub AddFile(ByVal form As ID3_Lab.MainForm, ByVal path As String)
+        Using answerer As New DialogAnswerer(DialogAnswerer.OpenFile(path))
+            form.addfile.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>Raises the control's Leave event, as moving the focus away does.</summary>
+    Sub Leave(ByVal box As Control)
+        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
+    End Sub
+
 End Module
 
 ''' <summary>
 ''' Answers the dialogs that open while it lives, one answer each in turn, from a timer on the
-''' form's thread, and keeps the text of each dialog.
+''' form's thread, and keeps the text of each dialog. A dialog without an answer gets OK.
 ''' </summary>
 Friend Class DialogAnswerer
     Implements IDisposable
@@ -60,6 +89,7 @@ Friend Class DialogAnswerer
         Next
     End Sub
 
+    ''' <summary>The dialog's title and texts, with the message that a message box paints itself.</summary>
     Private Shared Function TextOf(ByVal control As Control) As String
         Dim text As String = control.Text
         For Each field As Reflection.FieldInfo In control.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -71,9 +101,27 @@ Friend Class DialogAnswerer
         Return text
     End Function
 
-    ''' <summary>Clicks the button with this text.</summary>
+    ''' <summary>Clicks the button with this caption.</summary>
     Public Shared Function Click(ByVal caption As String) As Action(Of Form)
         Return Sub(dialog As Form) FindButton(dialog, caption).PerformClick()
+    End Function
+
+    ''' <summary>Types the path as the file name of an open dialog and opens it.</summary>
+    Public Shared Function OpenFile(ByVal path As String) As Action(Of Form)
+        Return Sub(dialog As Form)
+                   For Each box As ComboBox In dialog.Controls.OfType(Of ComboBox)()
+                       If box.DropDownStyle = ComboBoxStyle.DropDown Then box.Text = path
+                   Next
+                   Click("Open")(dialog)
+               End Sub
+    End Function
+
+    ''' <summary>Types the text in the dialog's first text box and clicks the button.</summary>
+    Public Shared Function Type(ByVal text As String, ByVal caption As String) As Action(Of Form)
+        Return Sub(dialog As Form)
+                   dialog.Controls.OfType(Of TextBox)().First().Text = text
+                   Click(caption)(dialog)
+               End Sub
     End Function
 
     Private Shared Function FindButton(ByVal parent As Control, ByVal caption As String) As Button

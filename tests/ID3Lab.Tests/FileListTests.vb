@@ -1,0 +1,124 @@
+Public Class FileListTests
+
+    Private Shared Function Rows(ByVal form As ID3_Lab.MainForm) As String
+        Return String.Join(",", form.FileList.Items.Cast(Of ListViewItem)().Select(Function(item) item.Text))
+    End Function
+
+    Private Shared Sub AddFolder(ByVal form As ID3_Lab.MainForm, ByVal folder As String)
+        form.FolderBrowser.SelectedPath = folder
+        Using answerer As New DialogAnswerer()
+            form.btn_Load.PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Add_Folder_lists_mp3_files_and_with_Include_Subfolders_those_of_the_subfolders()
+        Dim folder As String = NewFolder()
+        MakeMp3(Path.Combine(folder, "a.mp3"))
+        MakeMp3(Path.Combine(folder, "b.MP3"))
+        File.WriteAllText(Path.Combine(folder, "c.txt"), "not music")
+        MakeMp3(Path.Combine(folder, "sub", "d.mp3"))
+        Using form As ID3_Lab.MainForm = OpenMainForm()
+            AddFolder(form, folder)
+            Assert.Equal("a.mp3,b.MP3", Rows(form))
+            Assert.True(form.remall.Enabled)
+            Assert.True(form.BatchPanel.Enabled)
+
+            form.recurs.Checked = True
+            AddFolder(form, folder)
+            Assert.Equal("a.mp3,b.MP3,d.mp3", Rows(form))
+            Assert.Equal(Path.Combine(folder, "sub") & Path.DirectorySeparatorChar, form.FileList.Items(2).SubItems(1).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Add_File_selects_a_path_already_listed_instead_of_adding_it_again()
+        Dim folder As String = NewFolder()
+        Dim first As String = MakeMp3(Path.Combine(folder, "a.mp3"))
+        Using form As ID3_Lab.MainForm = OpenMainForm()
+            AddFile(form, first)
+            AddFile(form, MakeMp3(Path.Combine(folder, "b.mp3")))
+            AddFile(form, first)
+            Assert.Equal("a.mp3,b.mp3", Rows(form))
+            Assert.True(form.FileList.Items(0).Selected)
+            Assert.True(form.id3v1.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Selecting_a_file_fills_the_tags_track_details_and_warnings()
+        Dim mp3 As String = MakeMp3(Path.Combine(NewFolder(), "song.mp3"))
+        SetTags(mp3, Sub(v1, v2)
+                         v1.Title = "Old Title"
+                         v1.Performers = {"Band"}
+                         v2.Title = "New Title"
+                         v2.Performers = {"Band"}
+                         v2.Album = "Album"
+                         v2.Track = 3
+                         v2.TrackCount = 10
+                         v2.Genres = {"Rock"}
+                     End Sub)
+        ' A v1 year of two digits is one that the tag library warns about.
+        Dim bytes() As Byte = File.ReadAllBytes(mp3)
+        Text.Encoding.ASCII.GetBytes("99  ").CopyTo(bytes, bytes.Length - 128 + 93)
+        File.WriteAllBytes(mp3, bytes)
+        Using form As ID3_Lab.MainForm = OpenMainForm()
+            AddFile(form, mp3)
+            Assert.Equal("Old Title", form.txt_TitleV1.Text)
+            Assert.Equal("New Title", form.txt_TitleV2.Text)
+            Assert.Equal("Band", form.txt_ArtistV2.Text)
+            Assert.Equal("3", form.txt_TrackNumV2.Text)
+            Assert.Equal("10", form.txt_TrackCountV2.Text)
+            Assert.Equal("Rock", form.cmb_GenreV2.Text)
+            Assert.Equal("128", form.txt_BitRate.Text)
+            Assert.Equal("44100", form.txt_Frequency.Text)
+            Assert.Equal("3", form.txt_Layer.Text)
+            Assert.Equal("No", form.txt_VBR_HeaderFound.Text)
+            Assert.Equal(New FileInfo(mp3).Length.ToString(), form.txt_Size.Text)
+            Assert.Equal("Warnings - 1", form.TabWarnings.Text)
+            Assert.NotNull(form.ye1.Image)
+            Assert.Null(form.ye2.Image)
+            Assert.StartsWith("Different Title" & vbCrLf & "Different Track Number", form.ToolTip.GetToolTip(form.VersionsEqual))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_file_gone_from_disk_or_unreadable_is_reported_and_its_row_removed()
+        Dim folder As String = NewFolder()
+        Dim gone As String = MakeMp3(Path.Combine(folder, "gone.mp3"))
+        Dim bad As String = Path.Combine(folder, "bad.mp3")
+        File.WriteAllText(bad, "this is no MPEG audio")
+        Using form As ID3_Lab.MainForm = OpenMainForm()
+            AddFile(form, gone)
+            form.FileList.SelectedItems.Clear()
+            File.Delete(gone)
+            Using answerer As New DialogAnswerer()
+                form.FileList.Items(0).Selected = True
+                Assert.Contains("could not be found", answerer.Seen.Single())
+            End Using
+            Using answerer As New DialogAnswerer(DialogAnswerer.OpenFile(bad))
+                form.addfile.PerformClick()
+                Assert.Contains("Error reading file", answerer.Seen(1))
+            End Using
+            Assert.Equal(0, form.FileList.Items.Count)
+            Assert.False(form.id3v1.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Remove_drops_the_selected_file_and_Remove_All_empties_the_list()
+        Dim folder As String = NewFolder()
+        Using form As ID3_Lab.MainForm = OpenMainForm()
+            AddFile(form, MakeMp3(Path.Combine(folder, "a.mp3")))
+            AddFile(form, MakeMp3(Path.Combine(folder, "b.mp3")))
+            form.remo.PerformClick()
+            Assert.Equal("a.mp3", Rows(form))
+            Assert.Equal("", form.txt_BitRate.Text)
+            Assert.False(form.remo.Enabled)
+            form.remall.PerformClick()
+            Assert.Equal(0, form.FileList.Items.Count)
+            Assert.False(form.remall.Enabled)
+        End Using
+    End Sub
+
+End Class
