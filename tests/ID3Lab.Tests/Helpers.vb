@@ -101,9 +101,12 @@ Friend Class DialogAnswerer
         Return text
     End Function
 
-    ''' <summary>Clicks the button with this caption.</summary>
+    ''' <summary>Clicks the button with this caption, or closes a dialog that has none.</summary>
     Public Shared Function Click(ByVal caption As String) As Action(Of Form)
-        Return Sub(dialog As Form) FindButton(dialog, caption).PerformClick()
+        Return Sub(dialog As Form)
+                   Dim button As Button = FindButton(dialog, caption)
+                   If button Is Nothing Then dialog.Close() Else button.PerformClick()
+               End Sub
     End Function
 
     ''' <summary>Types the path as the file name of an open dialog and opens it.</summary>
