@@ -84,7 +84,13 @@ Friend Class DialogAnswerer
             If dialog.Modal AndAlso dialog.Visible AndAlso Not answered.Contains(dialog) Then
                 answered.Add(dialog)
                 Seen.Add(TextOf(dialog))
-                If answers.Count > 0 Then answers.Dequeue()(dialog) Else Click("OK")(dialog)
+                Try
+                    If answers.Count > 0 Then answers.Dequeue()(dialog) Else Click("OK")(dialog)
+                Catch ex As Exception
+                    ' A dialog the answer doesn't fit is closed, so that the test fails instead of waiting.
+                    Seen.Add(ex.ToString())
+                    dialog.Close()
+                End Try
             End If
         Next
     End Sub
@@ -104,7 +110,7 @@ Friend Class DialogAnswerer
     ''' <summary>Clicks the button with this caption, or closes a dialog that has none.</summary>
     Public Shared Function Click(ByVal caption As String) As Action(Of Form)
         Return Sub(dialog As Form)
-                   Dim button As Button = FindButton(dialog, caption)
+                   Dim button As Button = Find(Of Button)(dialog, Function(found) found.Text.Replace("&", "") = caption)
                    If button Is Nothing Then dialog.Close() Else button.PerformClick()
                End Sub
     End Function
@@ -122,15 +128,15 @@ Friend Class DialogAnswerer
     ''' <summary>Types the text in the dialog's first text box and clicks the button.</summary>
     Public Shared Function Type(ByVal text As String, ByVal caption As String) As Action(Of Form)
         Return Sub(dialog As Form)
-                   dialog.Controls.OfType(Of TextBox)().First().Text = text
+                   Find(Of TextBox)(dialog, Function(found) True).Text = text
                    Click(caption)(dialog)
                End Sub
     End Function
 
-    Private Shared Function FindButton(ByVal parent As Control, ByVal caption As String) As Button
+    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal match As Func(Of T, Boolean)) As T
         For Each child As Control In parent.Controls
-            If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = caption Then Return CType(child, Button)
-            Dim found As Button = FindButton(child, caption)
+            If TypeOf child Is T AndAlso match(CType(child, T)) Then Return CType(child, T)
+            Dim found As T = Find(child, match)
             If found IsNot Nothing Then Return found
         Next
         Return Nothing
