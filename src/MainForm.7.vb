@@ -26,7 +26,7 @@ Partial Public Class MainForm
             If cancelbatch Then Exit Sub
 
             Dim mp3file As New UltraID3 'create an object to hold the file data
-            Dim fileitems As New ListView.ListViewItemCollection(FileList)
+            Dim fileitems As ListView.ListViewItemCollection = FileList.Items
             Dim i As Integer = 0
 
             For Each item As ListViewItem In fileitems 'loops though all the files in the list
