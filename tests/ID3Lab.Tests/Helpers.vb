@@ -57,7 +57,12 @@ Friend Module Helpers
 
     ''' <summary>Raises the control's Leave event, as moving the focus away does.</summary>
     Sub Leave(ByVal box As Control)
-        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
+        Raise(box, "OnLeave", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Raises an event of the control through its On... method, as the user's action does.</summary>
+    Sub Raise(ByVal control As Control, ByVal method As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
     End Sub
 
 End Module
