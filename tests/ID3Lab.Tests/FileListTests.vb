@@ -83,6 +83,31 @@ Public Class FileListTests
     End Sub
 
     <Fact>
+    Public Sub A_variable_bitrate_file_shows_its_Xing_header_in_Track_Details()
+        Dim mp3 As String = MakeMp3(Path.Combine(NewFolder(), "vbr.mp3"), 100)
+        ' The Xing header sits after the side information of the first frame: its flags (all four
+        ' fields), the frame count, the byte count, the table of contents and the quality.
+        Dim bytes() As Byte = File.ReadAllBytes(mp3)
+        Dim xing As New List(Of Byte)(Text.Encoding.ASCII.GetBytes("Xing"))
+        For Each value As Integer In {15, 100, bytes.Length}
+            xing.AddRange(BitConverter.GetBytes(Net.IPAddress.HostToNetworkOrder(value)))
+        Next
+        xing.AddRange(New Byte(99) {})
+        xing.AddRange(BitConverter.GetBytes(Net.IPAddress.HostToNetworkOrder(57)))
+        xing.CopyTo(bytes, 36)
+        File.WriteAllBytes(mp3, bytes)
+        Using form As ID3_Lab.MainForm = OpenMainForm()
+            AddFile(form, mp3)
+            Assert.Equal("Yes", form.txt_VBR_HeaderFound.Text)
+            Assert.Equal("100", form.txt_VBR_FrameCount.Text)
+            Assert.Equal(bytes.Length.ToString(), form.txt_VBR_Size.Text)
+            Assert.Equal("57", form.txt_VBR_QualityRating.Text)
+            Assert.Equal("Yes", form.txt_VBR_TOCExists.Text)
+            Assert.Equal(TimeSpan.FromSeconds(100 * 1152 / 44100).ToString(), form.txt_VBR_Duration.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A_file_gone_from_disk_or_unreadable_is_reported_and_its_row_removed()
         Dim folder As String = NewFolder()
         Dim gone As String = MakeMp3(Path.Combine(folder, "gone.mp3"))
