@@ -116,7 +116,7 @@ Namespace HundredMilesSoftware.UltraID3Lib
                 Case "TOAL" : Return New ID3OriginalAlbumFrame(text)
                 Case "TOPE" : Return New ID3OriginalArtistFrame(text)
                 Case "TOLY" : Return New ID3OriginalLyricistFrame(text)
-                Case "TORY" : Return New ID3OriginalYearFrame(text)
+                Case "TORY", "TDOR" : Return New ID3OriginalYearFrame(text) ' TagLibSharp reads TORY as TDOR
                 Case "TPOS"
                     ' "2/3" is part 2 of a set of 3; the count may be left out.
                     Dim parts() As String = text.Split("/"c)
@@ -574,7 +574,7 @@ Namespace HundredMilesSoftware.UltraID3Lib
         ''' <summary>Frame creator for TagLibSharp: keeps a WXXX frame's fields as raw data.</summary>
         Friend Shared Function Create(ByVal data As ByteVector, ByVal offset As Integer, ByVal header As FrameHeader, ByVal version As Byte) As Frame
             If header.FrameId.ToString() <> "WXXX" Then Return Nothing
-            Return New UnknownFrame("WXXX", data.Mid(offset + CInt(FrameHeader.Size(version)), CInt(header.FrameSize)))
+            Return New UnknownFrame(data.Mid(offset, CInt(FrameHeader.Size(version) + header.FrameSize)), version)
         End Function
     End Class
 

@@ -37,6 +37,8 @@ Namespace HundredMilesSoftware.UltraID3Lib
                 End If
                 v23.WriteFlag = (ondisk And TagTypes.Id3v2) <> 0
                 v23.Load(CType(f.GetTag(TagTypes.Id3v2, True), TagLib.Id3v2.Tag), found)
+                Dim recordingdates As String = If(v23.WriteFlag, ReadRecordingDates(f), Nothing)
+                If recordingdates IsNot Nothing Then v23.Frames.Add(New ID3RecordingDatesFrame(recordingdates))
                 mFirstMPEGFrameInfo = New MPEGFrameInfo(f)
             End Using
             mFileName = filename
@@ -67,6 +69,29 @@ Namespace HundredMilesSoftware.UltraID3Lib
             mSize = New IO.FileInfo(mFileName).Length
             If problems.Count > 0 Then Throw New MultiExceptionException(problems)
         End Sub
+
+        ''' <summary>
+        ''' The text of the TRDA frame of an ID3v2.3 tag at the start of the file, or Nothing. TagLibSharp
+        ''' drops that frame, so the tag's frames are walked here: each is a 4-letter id, a 4-byte size
+        ''' and 2 flag bytes before its data, which starts with the text encoding.
+        ''' </summary>
+        Private Shared Function ReadRecordingDates(ByVal f As TagLib.File) As String
+            f.Seek(0)
+            Dim header As ByteVector = f.ReadBlock(10)
+            If header.Count < 10 OrElse header.Mid(0, 3) <> "ID3" OrElse header(3) <> 3 Then Return Nothing
+            Dim tag As ByteVector = f.ReadBlock(CInt(TagLib.Id3v2.SynchData.ToUInt(header.Mid(6, 4))))
+            If (header(5) And &H80) <> 0 Then TagLib.Id3v2.SynchData.ResynchByteVector(tag)
+            Dim position As Integer = If((header(5) And &H40) <> 0, 4 + CInt(tag.Mid(0, 4).ToUInt()), 0)
+            Do While position + 10 <= tag.Count AndAlso tag(position) <> 0
+                Dim size As Integer = CInt(tag.Mid(position + 4, 4).ToUInt())
+                If tag.Mid(position, 4) = "TRDA" AndAlso size > 0 Then
+                    Dim data As ByteVector = tag.Mid(position + 10, size)
+                    Return data.Mid(1).ToString(If(data(0) = 1, StringType.UTF16, StringType.Latin1)).TrimEnd(ChrW(0))
+                End If
+                position += 10 + size
+            Loop
+            Return Nothing
+        End Function
 
         Public ReadOnly Property FileName() As String
             Get

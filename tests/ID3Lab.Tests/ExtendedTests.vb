@@ -57,6 +57,30 @@ Public Class ExtendedTests
     End Sub
 
     <Fact>
+    Public Sub Every_extended_field_is_saved_as_its_frame_and_read_back()
+        Dim mp3 As String = MakeMp3(Path.Combine(NewFolder(), "song.mp3"))
+        SetTags(mp3, Sub(v1, v2) v2.Title = "Song")
+        Using form As ID3_Lab.MainForm = OpenMainForm()
+            AddFile(form, mp3)
+            Dim values As New List(Of String)
+            For Each item As ListViewItem In form.ExtendedFileds.Items
+                Select Case item.Text
+                    Case "Beats Per Minute" : item.SubItems(1).Text = "120"
+                    Case "Part of Set" : item.SubItems(1).Text = "1 of 2"
+                    Case "Original Year" : item.SubItems(1).Text = "1970"
+                    Case "Composers" : item.SubItems(1).Text = "Ann; Bob"
+                    Case Else : item.SubItems(1).Text = If(item.Text.EndsWith("Web Address"), "http://example.com/", "") & item.Text
+                End Select
+                item.Checked = True
+                values.Add(item.Text & "=" & item.SubItems(1).Text)
+            Next
+            form.btn_Write.PerformClick()
+            form.btn_reset.PerformClick()
+            Assert.Equal(values, form.ExtendedFileds.Items.Cast(Of ListViewItem)().Select(Function(item) If(item.Checked, item.Text & "=" & item.SubItems(1).Text, "")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Pictures_added_deleted_and_described_are_saved_and_read_back()
         Dim folder As String = NewFolder()
         Dim mp3 As String = MakeMp3(Path.Combine(folder, "song.mp3"))

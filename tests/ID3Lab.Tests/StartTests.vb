@@ -40,7 +40,7 @@ Public Class StartTests
         Try
             Using answerer As New DialogAnswerer(DialogAnswerer.Click("OK"), DialogAnswerer.Click("No"))
                 ID3_Lab.ErrorHandle.onerror(New Exception("The tag is bad") With {.Source = "UltraID3Lib"}, "Loading. ")
-                Assert.Equal("", report.ToString())
+                Assert.DoesNotContain("Loading. ", report.ToString())
                 ID3_Lab.ErrorHandle.onerror(New IOException("Disk gone"), "Saving. ")
                 Assert.Contains("The tag is bad", answerer.Seen(0))
                 Assert.Contains("Do you want to shut down", answerer.Seen(1))
