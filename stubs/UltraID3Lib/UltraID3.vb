@@ -209,8 +209,9 @@ Namespace HundredMilesSoftware.UltraID3Lib
     End Class
 
     Public Class ID3v23Tag
-        ' The text frames kept in the properties below; TYER is read by TagLibSharp as TDRC.
-        Private Shared ReadOnly PropertyFrameIds As String() = {"TIT2", "TPE1", "TALB", "COMM", "TCON", "TYER", "TDRC", "TRCK"}
+        ' The text frames kept in the properties below (the comment goes through TagLibSharp's own
+        ' property); TYER is read by TagLibSharp as TDRC.
+        Private Shared ReadOnly PropertyFrameIds As String() = {"TIT2", "TPE1", "TALB", "TCON", "TYER", "TDRC", "TRCK"}
 
         Public Property WriteFlag As Boolean
         Public Property Title As String = ""
