@@ -48,6 +48,15 @@ Namespace HundredMilesSoftware.UltraID3Lib
     ''' file keeps in that frame.
     ''' </summary>
     Public Class MPEGFrameInfo
+        ' Kilobits per second by the header's bitrate index: MPEG-1 layers I, II and III, then MPEG-2
+        ' and 2.5 layer I, and their layers II and III.
+        Private Shared ReadOnly Bitrates As Integer(,) = {
+            {0, 32, 64, 96, 128, 160, 192, 224, 256, 288, 320, 352, 384, 416, 448},
+            {0, 32, 48, 56, 64, 80, 96, 112, 128, 160, 192, 224, 256, 320, 384},
+            {0, 32, 40, 48, 56, 64, 80, 96, 112, 128, 160, 192, 224, 256, 320},
+            {0, 32, 48, 56, 64, 80, 96, 112, 128, 144, 160, 176, 192, 224, 256},
+            {0, 8, 16, 24, 32, 40, 48, 56, 64, 80, 96, 112, 128, 144, 160}}
+
         Public ReadOnly Property Bitrate As Integer
         Public ReadOnly Property Frequency As Integer
         Public ReadOnly Property Duration As TimeSpan
@@ -65,7 +74,6 @@ Namespace HundredMilesSoftware.UltraID3Lib
             If Not AudioHeader.Find(header, file, file.InvariantStartPosition) Then
                 Throw New ID3MetaDataException("No MPEG audio frame was found.", ID3ExceptionLevels.Exceptions)
             End If
-            Bitrate = header.AudioBitrate
             Frequency = header.AudioSampleRate
             Duration = file.Properties.Duration
             Level = header.Version
@@ -75,14 +83,15 @@ Namespace HundredMilesSoftware.UltraID3Lib
             OriginalFlag = header.IsOriginal
             ProtectionFlag = header.IsProtected
 
-            ' TagLibSharp gives neither the private bit nor the VBR quality and table of contents,
-            ' so these are read from the frame's own bytes.
+            ' TagLibSharp gives neither the private bit nor the VBR quality and table of contents, and
+            ' gives the average bitrate of a VBR file, so these are read from the frame's own bytes.
             Dim position As Long = file.Find(New ByteVector(CByte(255)), file.InvariantStartPosition)
             Do While position >= 0
                 file.Seek(position)
                 Dim frame As ByteVector = file.ReadBlock(200)
                 If frame.Count > 3 AndAlso (frame(1) And &HE0) = &HE0 Then
                     PrivateFlag = (frame(2) And 1) = 1
+                    Bitrate = Bitrates(If(Level = Version.Version1, Layer - 1, If(Layer = 1, 3, 4)), frame(2) >> 4)
                     Dim samples As Integer = If(Layer = 1, 384, If(Layer = 2 Or Level = Version.Version1, 1152, 576))
                     If header.XingHeader.Present Then
                         ' A constant-bitrate file may have the same header named Info.

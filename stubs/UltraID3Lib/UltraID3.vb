@@ -30,13 +30,14 @@ Namespace HundredMilesSoftware.UltraID3Lib
             Using f As TagLib.File = TagLib.File.Create(filename)
                 Dim ondisk As TagTypes = f.TagTypesOnDisk
                 v1.WriteFlag = (ondisk And TagTypes.Id3v1) <> 0
-                v1.Load(CType(f.GetTag(TagTypes.Id3v1, True), TagLib.Id3v1.Tag))
                 If v1.WriteFlag Then
+                    v1.Load(CType(f.GetTag(TagTypes.Id3v1), TagLib.Id3v1.Tag))
+                    f.Mode = TagLib.File.AccessMode.Read
                     f.Seek(f.Length - 128)
                     v1.Check(f.ReadBlock(128), found)
                 End If
                 v23.WriteFlag = (ondisk And TagTypes.Id3v2) <> 0
-                v23.Load(CType(f.GetTag(TagTypes.Id3v2, True), TagLib.Id3v2.Tag), found)
+                If v23.WriteFlag Then v23.Load(CType(f.GetTag(TagTypes.Id3v2), TagLib.Id3v2.Tag), found)
                 Dim recordingdates As String = If(v23.WriteFlag, ReadRecordingDates(f), Nothing)
                 If recordingdates IsNot Nothing Then v23.Frames.Add(New ID3RecordingDatesFrame(recordingdates))
                 mFirstMPEGFrameInfo = New MPEGFrameInfo(f)
@@ -209,8 +210,8 @@ Namespace HundredMilesSoftware.UltraID3Lib
     End Class
 
     Public Class ID3v23Tag
-        ' The text frames kept in the properties below (the comment goes through TagLibSharp's own
-        ' property); TYER is read by TagLibSharp as TDRC.
+        ' The text frames kept in the properties below (the comment is kept in its own frame); TYER is
+        ' read by TagLibSharp as TDRC.
         Private Shared ReadOnly PropertyFrameIds As String() = {"TIT2", "TPE1", "TALB", "TCON", "TYER", "TDRC", "TRCK"}
 
         Public Property WriteFlag As Boolean
@@ -247,7 +248,8 @@ Namespace HundredMilesSoftware.UltraID3Lib
             Title = GetText(tag, "TIT2")
             Artist = GetText(tag, "TPE1")
             Album = GetText(tag, "TALB")
-            Comments = If(tag.Comment, "")
+            Dim comment As TagLib.Id3v2.CommentsFrame = TagLib.Id3v2.CommentsFrame.Get(tag, "", Nothing, False)
+            Comments = If(comment Is Nothing, "", comment.Text)
             ' TCON holds the genre with the refinements (RX) for a remix and (CR) for a cover.
             For Each name As String In tag.Genres
                 If name = "RX" Then
@@ -289,7 +291,12 @@ Namespace HundredMilesSoftware.UltraID3Lib
             SetText(tag, "TIT2", Title)
             SetText(tag, "TPE1", Artist)
             SetText(tag, "TALB", Album)
-            tag.Comment = Comments
+            ' The comment goes in the comment frame without a description that it was read from, in that
+            ' frame's language; comment frames with a description of their own stay as they are.
+            Dim comment As TagLib.Id3v2.CommentsFrame = If(TagLib.Id3v2.CommentsFrame.Get(tag, "", Nothing, False), TagLib.Id3v2.CommentsFrame.Get(tag, "", "eng", True))
+            comment.Text = Comments
+            comment.TextEncoding = TagLib.Id3v2.Tag.DefaultEncoding
+            If Comments = "" Then tag.RemoveFrame(comment)
             SetText(tag, "TCON", If(IsRemix, "(RX)", "") & If(IsCover, "(CR)", "") & Genre)
             tag.Year = If(Year.HasValue, CUInt(Year.Value), 0UI)
             If TrackNum.HasValue Then SetText(tag, "TRCK", TrackNum & If(TrackCount.HasValue, "/" & TrackCount, ""))

@@ -79,6 +79,18 @@ Public Class FileListTests
             Assert.NotNull(form.ye1.Image)
             Assert.Null(form.ye2.Image)
             Assert.StartsWith("Different Title" & vbCrLf & "Different Track Number", form.ToolTip.GetToolTip(form.VersionsEqual))
+
+            ' A valid v1 tag gives no warning, whatever the v2 tag before the audio holds.
+            Dim valid As String = MakeMp3(Path.Combine(NewFolder(), "valid.mp3"))
+            SetTags(valid, Sub(v1, v2)
+                               v1.Year = 2001
+                               v1.Genres = {"Jazz"}
+                               v2.Comment = New String("a"c, 200)
+                           End Sub)
+            AddFile(form, valid)
+            Assert.Equal("2001", form.txt_YearV1.Text)
+            Assert.Equal("Warnings", form.TabWarnings.Text)
+            Assert.Null(form.ye1.Image)
         End Using
     End Sub
 
@@ -89,7 +101,7 @@ Public Class FileListTests
         ' fields), the frame count, the byte count, the table of contents and the quality.
         Dim bytes() As Byte = File.ReadAllBytes(mp3)
         Dim xing As New List(Of Byte)(Text.Encoding.ASCII.GetBytes("Xing"))
-        For Each value As Integer In {15, 100, bytes.Length}
+        For Each value As Integer In {15, 100, 20000}
             xing.AddRange(BitConverter.GetBytes(Net.IPAddress.HostToNetworkOrder(value)))
         Next
         xing.AddRange(New Byte(99) {})
@@ -100,7 +112,9 @@ Public Class FileListTests
             AddFile(form, mp3)
             Assert.Equal("Yes", form.txt_VBR_HeaderFound.Text)
             Assert.Equal("100", form.txt_VBR_FrameCount.Text)
-            Assert.Equal(bytes.Length.ToString(), form.txt_VBR_Size.Text)
+            Assert.Equal("20000", form.txt_VBR_Size.Text)
+            ' The bitrate is the first frame's, not the average that the header's byte count gives.
+            Assert.Equal("128", form.txt_BitRate.Text)
             Assert.Equal("57", form.txt_VBR_QualityRating.Text)
             Assert.Equal("Yes", form.txt_VBR_TOCExists.Text)
             Assert.Equal(TimeSpan.FromSeconds(100 * 1152 / 44100).ToString(), form.txt_VBR_Duration.Text)

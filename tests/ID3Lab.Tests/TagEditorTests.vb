@@ -1,6 +1,6 @@
 Public Class TagEditorTests
 
-    ''' <summary>A listed and selected MP3 whose two tags hold the same title and artist.</summary>
+    ''' <summary>A listed and selected MP3 whose two tags hold the same title, artist and comment.</summary>
     Private Shared Function OpenTagged(ByRef mp3 As String) As ID3_Lab.MainForm
         mp3 = MakeMp3(Path.Combine(NewFolder(), "song.mp3"))
         SetTags(mp3, Sub(v1, v2)
@@ -8,6 +8,8 @@ Public Class TagEditorTests
                          v1.Performers = {"Singer"}
                          v1.Track = 2
                          v1.Genres = {"Pop"}
+                         v1.Comment = "first comment"
+                         TagLib.Id3v2.CommentsFrame.Get(v2, "", "eng", True).Text = "first comment"
                          v2.Genres = {"Pop"}
                          v2.TrackCount = 3
                          v2.Title = "Song"
@@ -33,6 +35,7 @@ Public Class TagEditorTests
             form.txt_YearV2.Text = "2002"
             form.cmb_GenreV2.Text = "Jazz"
             form.chk_IsRemixV2.Checked = True
+            form.txt_CommentsV2.Text = "second comment"
             form.btn_Write.PerformClick()
             Assert.Equal(New String("t"c, 30), form.txt_TitleV1.Text)
 
@@ -56,6 +59,9 @@ Public Class TagEditorTests
         Assert.Equal(3, v2.Version)
         Assert.Equal("4/9", TagLib.Id3v2.TextInformationFrame.Get(v2, "TRCK", False).Text(0))
         Assert.Equal(2002UI, v2.Year)
+        Dim comment As TagLib.Id3v2.CommentsFrame = v2.GetFrames(Of TagLib.Id3v2.CommentsFrame)().Single()
+        Assert.Equal("second comment", comment.Text)
+        Assert.Equal("eng", comment.Language)
     End Sub
 
     <Fact>
@@ -92,6 +98,10 @@ Public Class TagEditorTests
             Assert.False(form.Panelv1.Enabled)
             Assert.False(form.totwo.Enabled)
             form.btn_Write.PerformClick()
+            ' Read again, the tag the file no longer has is empty, not filled from the other.
+            form.btn_reset.PerformClick()
+            Assert.False(form.chk_WriteID3v1Tag.Checked)
+            Assert.Equal("", form.txt_TitleV1.Text)
         End Using
         Assert.Equal(TagLib.TagTypes.Id3v2, ReadTags(mp3).TagTypesOnDisk)
     End Sub
