@@ -242,7 +242,7 @@ Namespace HundredMilesSoftware.UltraID3Lib
         End Sub
 
         Friend Sub Load(ByVal tag As TagLib.Id3v2.Tag, ByVal found As ID3ExceptionCollection)
-            If WriteFlag And tag.Version <> 3 Then
+            If tag.Version <> 3 Then
                 found.Add(New ID3MetaDataException("The ID3v2 tag is version 2." & tag.Version & "; it is saved as version 2.3.", ID3ExceptionLevels.Exceptions))
             End If
             Title = GetText(tag, "TIT2")
