@@ -223,8 +223,9 @@ Partial Public Class MainForm
             txt_AlbumV2.Text = ""
             txt_YearV1.Text = ""
             txt_YearV2.Text = ""
-            cmb_GenreV1.Text = ""
-            cmb_GenreV2.Text = ""
+            cmb_GenreV1.SelectedIndex = -1
+            cmb_GenreV1.SelectedIndex = -1 ' a bound box takes its first item on the first -1
+            cmb_GenreV2.SelectedIndex = -1
             txt_CommentsV1.Text = ""
             txt_CommentsV2.Text = ""
             chk_IsCoverV2.Checked = False

@@ -41,6 +41,8 @@ Public Class TagEditorTests
 
             form.clear.PerformClick()
             Assert.Equal("", form.txt_TitleV2.Text)
+            Assert.Equal("", form.cmb_GenreV1.Text)
+            Assert.Equal("", form.cmb_GenreV2.Text)
             form.btn_reset.PerformClick()
             Assert.Equal(New String("t"c, 30), form.txt_TitleV1.Text)
             Assert.Equal("2001", form.txt_YearV1.Text)
