@@ -45,6 +45,9 @@ Friend Module Helpers
         Dim form As New ID3_Lab.MainForm
         form.Show()
         Application.DoEvents()
+        ' Mono's file dialog hangs in a remembered folder that is gone, so the dialogs start in an existing one.
+        form.OpenFileDialog.InitialDirectory = Path.GetTempPath()
+        form.SelectPictureDialog.InitialDirectory = Path.GetTempPath()
         Return form
     End Function
 
