@@ -195,15 +195,13 @@ Partial Public Class MainForm
                     Case "Part of Set"
                         frames.Remove(FrameTypes.PartOfSet)
                         If item.Checked And item.SubItems(1).Text <> "" Then
-                            ' The value is split on single spaces and needs exactly three pieces.
-                            ' "1 / 12" gives set 1 of 12. "1/12" or "1  / 12" gives some other
-                            ' count and writes nothing, but the old frame is already gone. The
-                            ' middle piece is never checked.
-                            Dim arr() As String = item.SubItems(1).Text.Split(" "c)
-                            If arr.Length = 3 Then ' pattern of n/m 
+                            ' The value is split at "of" or "/", so "1 of 12", "1/12" and "1  of 12"
+                            ' all give set 1 of 12.
+                            Dim arr() As String = item.SubItems(1).Text.Split(New String() {"of", "/"}, StringSplitOptions.None)
+                            If arr.Length = 2 Then ' pattern of n/m 
                                 ' Byte.Parse throws on non-numeric text or values above 255. That
                                 ' stops the loop, with name still "Part of Set".
-                                Dim frame As New ID3PartOfSetFrame(GetNullableByte(arr(0)), GetNullableByte(arr(2)))
+                                Dim frame As New ID3PartOfSetFrame(GetNullableByte(arr(0).Trim), GetNullableByte(arr(1).Trim))
                                 frames.Add(frame)
                             End If
                         End If

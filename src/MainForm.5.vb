@@ -465,7 +465,7 @@ Partial Public Class MainForm
             ElseIf CInt(txt_TrackNumV2.Text) < 1 Then
                 MsgBox("The track number must be more than 0", MsgBoxStyle.Exclamation, "Error")
                 txt_TrackNumV2.Focus()
-            ElseIf txt_TrackCountV2.Text.Length > 0 Then
+            ElseIf txt_TrackCountV2.Text.Length > 0 And isnum(txt_TrackCountV2.Text) Then
                 If CInt(txt_TrackCountV2.Text) < CInt(txt_TrackNumV2.Text) Then
                     MsgBox("The track number must not be larger than the number of tracks", MsgBoxStyle.Exclamation, "Error")
                     txt_TrackNumV2.Focus()
@@ -478,7 +478,7 @@ Partial Public Class MainForm
         If Not isnum(txt_TrackCountV2.Text) Then
             MsgBox("The number of tracks must be a number", MsgBoxStyle.Exclamation, "Error")
             txt_TrackCountV2.Focus()
-        ElseIf txt_TrackNumV2.Text = "" Or txt_TrackCountV2.Text = "" Then
+        ElseIf txt_TrackNumV2.Text = "" Or txt_TrackCountV2.Text = "" Or Not isnum(txt_TrackNumV2.Text) Then
         Else
             If CInt(txt_TrackCountV2.Text) < CInt(txt_TrackNumV2.Text) Then
                 MsgBox("The track number must not be larger than the number of tracks", MsgBoxStyle.Exclamation, "Error")

@@ -271,7 +271,7 @@ Partial Public Class MainForm
                         .ID3v23Tag.TrackNum = .ID3v1Tag.TrackNum
                         .ID3v23Tag.Album = .ID3v1Tag.Album
                         .ID3v23Tag.Year = .ID3v1Tag.Year
-                        .ID3v23Tag.Genre = .ID3v1Tag.Genre
+                        .ID3v23Tag.Genre = .ID3v1Tag.GenreName
                         .ID3v23Tag.Comments = .ID3v1Tag.Comments
                     End With
                 End If

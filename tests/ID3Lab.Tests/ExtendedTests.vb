@@ -12,6 +12,16 @@ Public Class ExtendedTests
         Row(form, name).Selected = False
     End Sub
 
+    ''' <summary>Answers the Part of Set dialog with the part and the count.</summary>
+    Private Shared Function PartOfSet(ByVal part As String, ByVal count As String) As Action(Of Form)
+        Return Sub(dialog)
+                   Dim partdialog As ID3_Lab.PartOfSetDialog = CType(dialog, ID3_Lab.PartOfSetDialog)
+                   partdialog.txt_Part.Text = part
+                   partdialog.txt_of.Text = count
+                   partdialog.OK_Button.PerformClick()
+               End Sub
+    End Function
+
     <Fact>
     Public Sub Extended_fields_edited_and_removed_are_saved_and_read_back()
         Dim mp3 As String = MakeMp3(Path.Combine(NewFolder(), "song.mp3"))
@@ -31,12 +41,7 @@ Public Class ExtendedTests
                                         Next
                                         composers.OK_Button.PerformClick()
                                     End Sub)
-            Edit(form, "Part of Set", Sub(dialog)
-                                          Dim part As ID3_Lab.PartOfSetDialog = CType(dialog, ID3_Lab.PartOfSetDialog)
-                                          part.txt_Part.Text = "2"
-                                          part.txt_of.Text = "3"
-                                          part.OK_Button.PerformClick()
-                                      End Sub)
+            Edit(form, "Part of Set", PartOfSet("2", "3"))
             Row(form, "Publisher").Selected = True
             form.RemoveToolStripMenuItem.PerformClick()
             Assert.False(Row(form, "Publisher").Checked)
@@ -48,11 +53,18 @@ Public Class ExtendedTests
             Assert.Equal("2 of 3", Row(form, "Part of Set").SubItems(1).Text)
             Assert.True(Row(form, "Part of Set").Checked)
             Assert.False(Row(form, "Publisher").Checked)
+
+            ' A space typed beside a number still gives the set.
+            Row(form, "Publisher").Selected = False
+            Edit(form, "Part of Set", PartOfSet("2 ", "4"))
+            form.btn_Write.PerformClick()
+            form.btn_reset.PerformClick()
+            Assert.Equal("2 of 4", Row(form, "Part of Set").SubItems(1).Text)
         End Using
         Dim saved As TagLib.Tag = ReadTags(mp3).GetTag(TagLib.TagTypes.Id3v2)
         Assert.Equal({"Ann", "Bob"}, saved.Composers)
         Assert.Equal(2UI, saved.Disc)
-        Assert.Equal(3UI, saved.DiscCount)
+        Assert.Equal(4UI, saved.DiscCount)
         Assert.Null(saved.Publisher)
     End Sub
 

@@ -34,8 +34,11 @@ Public Class RenamerBatchTests
     Public Sub The_batch_tags_from_the_file_and_folder_names_and_renames_every_file()
         Dim album As String = Path.Combine(NewFolder(), "Artist", "Album")
         Using form As ID3_Lab.MainForm = OpenMainForm()
-            AddFile(form, MakeMp3(Path.Combine(album, "01.mp3")))
-            AddFile(form, MakeMp3(Path.Combine(album, "02.mp3")))
+            For Each track As String In {"01", "02"}
+                Dim mp3 As String = MakeMp3(Path.Combine(album, track & ".mp3"))
+                SetTags(mp3, Sub(v1, v2) v1.Genres = {"Rock"})
+                AddFile(form, mp3)
+            Next
             form.MainTabControl.SelectedTab = form.TabBatch
             form.cmb_BatchTitle.SelectedItem = "File Name"
             form.cmb_BatchAlbum.SelectedItem = "First Folder"
@@ -45,6 +48,7 @@ Public Class RenamerBatchTests
             Assert.Equal("Artist", form.lbl_BatchArtist.Text)
             form.BatchRename.Checked = True
             form.cmb_BatchRename.SelectedItem = "Artist Name - Track Title"
+            form.copytov2.Checked = True
             form.btn_RunBatch.PerformClick()
             Assert.Equal("Run Batch Tagger", form.btn_RunBatch.Text)
             Assert.Equal(100, form.BatchProgressBar.Value)
@@ -57,6 +61,7 @@ Public Class RenamerBatchTests
                 Assert.Equal("Album", tag.Album)
                 Assert.Equal("Artist", tag.FirstPerformer)
             Next
+            Assert.Equal("Rock", TagLib.Id3v2.TextInformationFrame.Get(CType(saved.GetTag(TagLib.TagTypes.Id3v2), TagLib.Id3v2.Tag), "TCON", False).Text.Single())
         Next
     End Sub
 

@@ -165,6 +165,16 @@ Public Class TagEditorTests
                     check.Item1.Text = valid
                 End Using
             Next
+            ' The other track box holding no number is left to its own check, not compared.
+            For Each boxes As TextBox() In {New TextBox() {form.txt_TrackNumV2, form.txt_TrackCountV2}, New TextBox() {form.txt_TrackCountV2, form.txt_TrackNumV2}}
+                Dim valid As String = boxes(0).Text
+                boxes(0).Text = "x"
+                Using answerer As New DialogAnswerer()
+                    Leave(boxes(1))
+                    Assert.Empty(answerer.Seen)
+                End Using
+                boxes(0).Text = valid
+            Next
             form.cmb_GenreV2.SelectedIndex = -1
             Leave(form.cmb_GenreV2)
             Assert.Equal("Other", form.cmb_GenreV2.Text)
