@@ -21,7 +21,7 @@ Module ErrorHandle
                     ' Every other exception in the collection is reported and asks separately
                     ' whether to shut down.
                     error_report.errors.handle_error(ic, Application.ProductName, Application.ProductVersion, extrainfo)
-                    Dim result As DialogResult = MessageBox.Show(extrainfo & ex.Message & vbCrLf & "Do you want to shut down " & Application.ProductName, "Error", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
+                    Dim result As DialogResult = MessageBox.Show(extrainfo & ic.Message & vbCrLf & "Do you want to shut down " & Application.ProductName, "Error", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
                     If result = DialogResult.Yes Then
                         Application.Exit()
                     End If

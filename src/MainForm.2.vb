@@ -171,7 +171,7 @@ Partial Public Class MainForm
     Private Sub ExtendedFileds_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ExtendedFileds.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' Only the right button opens the menu.
-            ExtendedContextMenuStrip.Show()
+            ExtendedContextMenuStrip.Show(ExtendedFileds, e.Location)
         End If
     End Sub
 

@@ -616,9 +616,10 @@ Partial Public Class MainForm
                                 ' Cancelling returns before any v2 field or WriteFlag is set.
                                 ' savetag still calls Write afterwards, so the v1 changes are
                                 ' saved anyway.
+                                mytrack.Dispose()
                                 Exit Sub
                             End If
-                            mytrack.Close()
+                            mytrack.Dispose()
 
                         End If
                     End If

@@ -13,6 +13,7 @@ Partial Public Class MainForm
             Dim errormessage As String = ""
             If FileList.SelectedItems.Count = 0 Then
                 VersionsEqual.Image = Nothing
+                ToolTip.SetToolTip(VersionsEqual, errormessage)
                 Exit Sub
             End If
             VersionsEqual.Image = My.Resources.img_tick
@@ -79,8 +80,8 @@ Partial Public Class MainForm
                         errormessage = errormessage + vbCrLf + "Different Comments"
                     End If
                 End If
-                ToolTip.SetToolTip(VersionsEqual, errormessage)
             End If
+            ToolTip.SetToolTip(VersionsEqual, errormessage)
         Catch ex As Exception
             onerror(ex, "Error comparing ID3v1 and ID3v2 tags. ")
         End Try
@@ -389,6 +390,7 @@ Partial Public Class MainForm
                         ExtendedFileds.SelectedItems(0).SubItems(1).Text = partofset.txt_Part.Text + " of " + partofset.txt_of.Text
                         ExtendedFileds.SelectedItems(0).Checked = True
                     End If
+                    partofset.Dispose()
                 ElseIf ExtendedFileds.SelectedItems(0).Name = "Involved People" Then
                     Dim peoplelist As New MultiDialog(ExtendedFileds.SelectedItems(0).SubItems(1).Text, "Involved People")
                     peoplelist.ShowDialog()
@@ -403,6 +405,7 @@ Partial Public Class MainForm
                         If str.EndsWith("; ") Then str = Mid(str, 1, str.Length - 2)
                         ExtendedFileds.SelectedItems(0).SubItems(1).Text = str
                     End If
+                    peoplelist.Dispose()
                 ElseIf ExtendedFileds.SelectedItems(0).Name = "Composers" Then
                     Dim peoplelist As New MultiDialog(ExtendedFileds.SelectedItems(0).SubItems(1).Text, "Composers")
                     peoplelist.ShowDialog()
@@ -415,6 +418,7 @@ Partial Public Class MainForm
                         If str.EndsWith("; ") Then str = Mid(str, 1, str.Length - 2)
                         ExtendedFileds.SelectedItems(0).SubItems(1).Text = str
                     End If
+                    peoplelist.Dispose()
                 Else
                     inputstring = InputBox("Please enter the " + ExtendedFileds.SelectedItems(0).Text, "Edit " + ExtendedFileds.SelectedItems(0).Text, ExtendedFileds.SelectedItems(0).SubItems(1).Text)
                     ' InputBox returns an empty string on Cancel, so an empty entry leaves the

@@ -222,7 +222,7 @@ Partial Public Class MainForm
                         " process." & vbCrLf & "Please close any processes using this file before you continue. ", _
                         "File in use", MessageBoxButtons.RetryCancel, MessageBoxIcon.Exclamation)
                     If r = Windows.Forms.DialogResult.Cancel Then
-                        Exit Sub
+                        GoTo reload
                     End If
                 Loop
                 If fi2.Exists = False Then
@@ -244,14 +244,14 @@ Partial Public Class MainForm
                                     ".mp3 is being used by another process." & vbCrLf & "Please close any processes using this file before you continue. ", _
                                                            "File in use", MessageBoxButtons.RetryCancel, MessageBoxIcon.Exclamation)
                                 If r = Windows.Forms.DialogResult.Cancel Then
-                                    Exit Sub
+                                    GoTo reload
                                 End If
                             Loop
                             ' now delete the file in there way
                             File.Delete(path & txt_output.Text & ".mp3")
                             My.Computer.FileSystem.RenameFile(FileList.SelectedItems.Item(0).Name, txt_output.Text & ".mp3")
                         Else
-                            Exit Sub
+                            GoTo reload
                         End If
                     End If
 
@@ -261,6 +261,8 @@ Partial Public Class MainForm
                 FileList.SelectedItems.Item(0).Text = txt_output.Text & ".mp3"
                 FileList.SelectedItems.Item(0).Name = path & txt_output.Text & ".mp3"
                 LoadFile(FileList.SelectedItems.Item(0).Name)
+                ' A cancelled or declined rename comes here too, to give the file back to the player.
+reload:
                 wmp.URL = mp3file.FileName
                 ' The position is restored even when paused, but playback only resumes if it was
                 ' playing before.
