@@ -568,7 +568,8 @@ Partial Public Class MainForm
                     txt_CommentsV1.Text = Mid(txt_CommentsV1.Text, 1, 28)
                     .Comments = txt_CommentsV1.Text.Trim
 
-                    .Genre = CByte(cmb_GenreV1.SelectedValue)
+                    ' With no genre selected, 255 (no genre) is saved.
+                    .Genre = If(cmb_GenreV1.SelectedValue Is Nothing, CByte(255), CByte(cmb_GenreV1.SelectedValue))
 
                     txt_TitleV1.Text = Mid(txt_TitleV1.Text, 1, 30)
                     .Title = txt_TitleV1.Text.Trim

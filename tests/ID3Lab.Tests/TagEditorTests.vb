@@ -104,8 +104,13 @@ Public Class TagEditorTests
             form.btn_reset.PerformClick()
             Assert.False(form.chk_WriteID3v1Tag.Checked)
             Assert.Equal("", form.txt_TitleV1.Text)
+            Assert.Equal(TagLib.TagTypes.Id3v2, ReadTags(mp3).TagTypesOnDisk)
+
+            ' Checked again, the new v1 tag is saved without a genre, as none is selected.
+            form.chk_WriteID3v1Tag.Checked = True
+            form.btn_Write.PerformClick()
         End Using
-        Assert.Equal(TagLib.TagTypes.Id3v2, ReadTags(mp3).TagTypesOnDisk)
+        Assert.Empty(ReadTags(mp3).GetTag(TagLib.TagTypes.Id3v1).Genres)
     End Sub
 
     <Fact>
