@@ -2,13 +2,9 @@ Imports System.IO
 
 Imports HundredMilesSoftware.UltraID3Lib
 Imports WMPLib
-Imports AxWMPLib
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
-
-#Region " Variables "
-#End Region
 
     ''' <summary>
     ''' Applies the extended-field rows to the in-memory v2.3 frames. The file is not saved here. If

@@ -1,6 +1,3 @@
-Imports Microsoft.Win32
-Imports System.Security.Permissions
-
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 

@@ -1,11 +1,8 @@
 #Region " Imports "
 
 Imports System.IO
-Imports System.Runtime.InteropServices
 
 Imports HundredMilesSoftware.UltraID3Lib
-
-Imports ID3_Lab.Resources.Base64ImageLibrary
 
 #End Region 'Imports
 
