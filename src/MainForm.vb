@@ -26,7 +26,7 @@ Partial Public Class MainForm
     ''' disabled until a file is loaded, and only then is the player set up and its tracker thread
     ''' started.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.InitGenreComboBoxes()
         InitialiseExtendedList()
         InitialiseBatchCmb()

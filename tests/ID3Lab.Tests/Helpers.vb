@@ -40,7 +40,7 @@ Friend Module Helpers
         Return file
     End Function
 
-    ''' <summary>MainForm as the program builds it, shown so that Form1_Load runs.</summary>
+    ''' <summary>MainForm as the program builds it, shown so that MainForm_Load runs.</summary>
     Function OpenMainForm() As ID3_Lab.MainForm
         Dim form As New ID3_Lab.MainForm
         form.Show()

@@ -12,7 +12,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub Form1_Load_fills_the_lists_and_disables_the_file_controls()
+    Public Sub MainForm_Load_fills_the_lists_and_disables_the_file_controls()
         Using form As ID3_Lab.MainForm = OpenMainForm()
             Dim genres As New HundredMilesSoftware.UltraID3Lib.UltraID3
             Assert.Equal(genres.GenreInfos.Count, form.cmb_GenreV1.Items.Count)
