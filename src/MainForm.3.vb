@@ -289,13 +289,6 @@ Partial Public Class MainForm
             txt_VBR_QualityRating.Text = ""
             txt_VBR_TOCExists.Text = ""
 
-            txt_VBR_HeaderFound.Text = ""
-            txt_VBR_Duration.Text = ""
-            txt_VBR_FrameCount.Text = ""
-            txt_VBR_Size.Text = ""
-            txt_VBR_QualityRating.Text = ""
-            txt_VBR_TOCExists.Text = ""
-
         Catch exception As Exception
             ErrorHandle.onerror(exception, "Error clearing MPEG information. ")
         End Try

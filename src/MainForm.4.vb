@@ -62,7 +62,7 @@ Partial Public Class MainForm
                             frames.Add(composer)
                         End If
 
-                    Case "Conductor" ' FrameTypes.Conductor 51
+                    Case "Conductor"
                         frames.Remove(FrameTypes.Conductor)
                         If item.Checked And item.SubItems(1).Text <> "" Then
                             Dim frame As New ID3ConductorFrame(item.SubItems(1).Text)

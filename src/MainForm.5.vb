@@ -226,13 +226,11 @@ Partial Public Class MainForm
         On Error Resume Next
         Dim iFileNo As Integer = FreeFile()
         Dim ErrorNumber As Integer
-        Dim ErrorDescription As String
         FileOpen(iFileNo, strFileSpec, OpenMode.Input, , OpenShare.LockRead, -1)
         FileClose(iFileNo)
         ' The error is read while Resume Next is still in effect. A failure in either FileOpen or
         ' FileClose leaves a nonzero number here.
         ErrorNumber = Err.Number
-        ErrorDescription = Err.Description
         On Error GoTo 0
 
         Select Case ErrorNumber
@@ -310,7 +308,6 @@ Partial Public Class MainForm
                     Exit Sub
                 End If
             End If
-            txt_TrackNumV1.Text = Mid(txt_TrackNumV2.Text, 1, 4)
 
             ' Each value is cut to the ID3v1 field size: 30 characters for text, 4 for the year,
             ' 28 for comments.

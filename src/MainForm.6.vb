@@ -4,16 +4,10 @@ Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
 #Region " Declarations "
-#Region " Form and tag setup "
-
-#End Region
 #Region " Batch setup "
 
     Private cancelbatch As Boolean
 
-#End Region
-
-#Region " Controls "
 #End Region
 
 #End Region
